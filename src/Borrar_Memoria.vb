@@ -70,7 +70,7 @@ Friend Class Borrar_Memoria
 			
 			' Clears leftover input so that only the reply to "BBB" collects in resp1.
 			Comunicacion.serie.DiscardInBuffer()
-			resp = Comunicacion.serie.ReadExisting()
+			If Comunicacion.serie.BytesToRead > 0 Then resp = Comunicacion.serie.ReadExisting()
 			
 			' Deadline in milliseconds, which grows as Vacio shrinks; for example Vacio = 4000
 			' gives 96 * 30 + 2000 = 4880 ms.
@@ -103,13 +103,13 @@ Friend Class Borrar_Memoria
 
                 ' Replies are compared as whole strings, so any extra bytes stay unmatched until
                 ' the deadline and are reported as unexpected below.
-                If resp1 = "OK" & Environment.NewLine Then
+                If resp1 = "OK" & vbCrLf Then
                     ProgressBar1.Value = ProgressBar1.Maximum
                     MsgBox("La memoria ha sido borrada y verificada exitosamente.", MsgBoxStyle.Exclamation)
                     Refresh()
                     System.Windows.Forms.Application.DoEvents()
                     Exit Do
-                ElseIf resp1 = "KO" & Environment.NewLine Then
+                ElseIf resp1 = "KO" & vbCrLf Then
                     mensaje = "La memoria no pudo ser borrada correctamente." & Chr(10)
                     mensaje = mensaje & "Reintente el borrado." & Chr(10)
                     mensaje = mensaje & "Si el problema persiste contacte al fabricante"
@@ -117,7 +117,7 @@ Friend Class Borrar_Memoria
                     Refresh()
                     ProgressBar1.Value = 0
                     Exit Do
-                ElseIf resp1 = "??" & Environment.NewLine Then
+                ElseIf resp1 = "??" & vbCrLf Then
                     Call ventanaPregPreg()
                     ProgressBar1.Value = 0
                     Exit Do
@@ -129,9 +129,9 @@ Friend Class Borrar_Memoria
 			Refresh()
 			
             ' Something arrived, but it was none of the three known replies.
-            If resp1 <> "OK" & Environment.NewLine And _
-            resp1 <> "KO" & Environment.NewLine And _
-            resp1 <> "??" & Environment.NewLine And _
+            If resp1 <> "OK" & vbCrLf And _
+            resp1 <> "KO" & vbCrLf And _
+            resp1 <> "??" & vbCrLf And _
             resp1 <> "" Then
                 ventanaRespuestaInesperada()
 				ProgressBar1.Value = 0
@@ -147,7 +147,7 @@ Friend Class Borrar_Memoria
 			
 			sHabilitar()
 			
-            If resp1 = "OK" & Environment.NewLine Then
+            If resp1 = "OK" & vbCrLf Then
                 Me.Close()
             End If
 			

@@ -24,9 +24,9 @@ Friend Class Descompresor
             ProgressBar1.Minimum = 0
             ProgressBar1.Value = 0
 
-            ' Pto ends at the last backslash, or stays 0 if the path has none.
+            ' Pto ends at the last path separator, or stays 0 if the path has none.
             For f As Integer = 1 To Len(Aquel)
-                If (Mid(Aquel, f, 1) = "\") Then
+                If (Mid(Aquel, f, 1) = IO.Path.DirectorySeparatorChar) Then
                     Pto = f
                 End If
             Next

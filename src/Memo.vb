@@ -16,7 +16,7 @@ Friend Class Memo
         ProgressBar1.Visible = True
 
         ' Discards stale input so it cannot prefix the dump.
-        Comunicacion.serie.ReadExisting()
+        If Comunicacion.serie.BytesToRead > 0 Then Comunicacion.serie.ReadExisting()
         Datos_Salvados = False
         Text1.Visible = False
         CommonDialog1Save.Filter = "CSV (delimitado por comas) (*.csv)|*.csv|Texto (delimitado por tabulaciones) (*.txt)|*.txt"
@@ -46,15 +46,15 @@ Friend Class Memo
             ElseIf CommonDialog1Save.FilterIndex = 2 Then
                 extension_archivo = "txt"
             End If
-            ' Slash_Pos ends at the last backslash.
+            ' Slash_Pos ends at the last path separator.
             For I = 1 To Len(Nombre_Archivo)
-                If Mid(Nombre_Archivo, I, 1) = "\" Then
+                If Mid(Nombre_Archivo, I, 1) = IO.Path.DirectorySeparatorChar Then
                     Slash_Pos = I
                 End If
             Next I
             Dim punto_temporal As String = Nombre_Archivo
             Dim punto_pos As Integer = Len(Nombre_Archivo)
-            ' Takes the first dot after the last backslash. If none is found, punto_pos keeps the
+            ' Takes the first dot after the last path separator. If none is found, punto_pos keeps the
             ' full length.
             For I = Slash_Pos To Len(Nombre_Archivo)
                 If Mid(punto_temporal, I, 1) = "." Then
@@ -144,15 +144,18 @@ siguiente:
 
         'espera q se llene el buffer de 20487 o uil segundos
         Dim t_Inicial As Long = Environment.TickCount
+        ' The dump is collected as it arrives: a tty holds fewer unread bytes than the whole dump.
+        Dim cadena_final1 As String = ""
         Do
             System.Windows.Forms.Application.DoEvents() 'ATENCIÓN
+            If Comunicacion.serie.BytesToRead > 0 Then cadena_final1 = cadena_final1 & Comunicacion.serie.ReadExisting()
             ' Values above 20487 would exceed ProgressBar1.Maximum and throw, so the bar is not
             ' updated then.
-            If Comunicacion.serie.BytesToRead > 20487 Then
+            If Len(cadena_final1) > 20487 Then
             Else
-                ProgressBar1.Value = Comunicacion.serie.BytesToRead
+                ProgressBar1.Value = Len(cadena_final1)
             End If
-        Loop Until Comunicacion.serie.BytesToRead = 20487 Or Math.Abs(Environment.TickCount - t_Inicial) > 40000 + 5000 'antes 40000
+        Loop Until Len(cadena_final1) >= 20487 Or Math.Abs(Environment.TickCount - t_Inicial) > 40000 + 5000 'antes 40000
 
         noPuedoSalir = False
 
@@ -160,13 +163,10 @@ siguiente:
         Dim number_temp As Integer = 0
         Dim Leido As Integer = 0
 
-        Dim cadena_final1 As String
-
         Dim letra As Char
 
 
-        Leido = Comunicacion.serie.BytesToRead
-        cadena_final1 = Comunicacion.serie.ReadExisting() ' leer la data enviada por el Escalon
+        Leido = Len(cadena_final1) ' la data enviada por el Escalon
         ' Padding with "*" keeps every 5-char Mid slice full. The padded chars are summed too.
         Do While Len(cadena_final1) < 20487
             cadena_final1 = cadena_final1 & "*"
@@ -272,7 +272,7 @@ siguiente:
 
         Do
             I = I - 1
-            Slash_Pos = InStr(I, Archivo_Existe, "\")
+            Slash_Pos = InStr(I, Archivo_Existe, IO.Path.DirectorySeparatorChar)
         Loop Until I = 0 Or Slash_Pos <> 0
         Archivo_Existe = GenDirBak & Mid(Archivo_Existe, I)
 

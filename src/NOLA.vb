@@ -169,7 +169,7 @@ Module NOLA
         For j = 0 To 2
             Espera_Entre_Comandos()
             ' Stale input is dropped so that BytesToRead counts only this reply.
-            borrando = Comunicacion.serie.ReadExisting()
+            If Comunicacion.serie.BytesToRead > 0 Then borrando = Comunicacion.serie.ReadExisting()
 
             Comunicacion.serie.Write(Cmd)
             Debug.Print(Cmd)
@@ -227,7 +227,7 @@ Module NOLA
                 Do
                 Loop Until System.Math.Abs(System.Environment.TickCount - c) > 1000
 
-                rta = Comunicacion.serie.ReadExisting()
+                If Comunicacion.serie.BytesToRead > 0 Then rta = Comunicacion.serie.ReadExisting()
                 ' After 1 s and a drain, 32 'U' characters are sent and a 4-byte "OK" plus CrLf is
                 ' awaited. No reply gives "NC", any other reply gives "KO", and "OK" lets the loop
                 ' retry the command, for 3 attempts in all.
@@ -252,7 +252,7 @@ Module NOLA
 
         Next
 
-        borrando = Comunicacion.serie.ReadExisting()
+        If Comunicacion.serie.BytesToRead > 0 Then borrando = Comunicacion.serie.ReadExisting()
         Return "KO" & vbCrLf
 
     End Function
@@ -289,7 +289,7 @@ Module NOLA
     ''' appended last. Err_Num = 255 only flags inconsistent memory for the summary.
     ''' </summary>
     Public Sub Guarda_En_Archivo(ByRef Nombre As String, _
-        ByRef separa)
+        ByRef separa As Char)
 
         Dim encab As String = ""
         Dim Mediciones As String
