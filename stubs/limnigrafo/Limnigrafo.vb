@@ -3,7 +3,7 @@
 ' ports) and answers the logger's serial protocol (shared device-protocol.md) from its own state:
 ' memory, clock, mode, interval, unit number, range, current reading and firmware version. It
 ' holds the terminal's other side open itself, so it keeps answering while the program closes and
-' reopens the port. It does not record readings over time.
+' reopens the port, and prints each command it receives. It does not record readings over time.
 '
 ' Settings: --puerto PATH (/dev/ttyUSB0), --memoria FILE (a memory image: at least 4096 lines, each
 ' starting with a 4-digit hex word; without it the memory is empty), --equipo N (1),
@@ -63,8 +63,6 @@ Module Limnigrafo
         open(Esclavo, O_RDWR Or O_NOCTTY)
         IO.File.Delete(Puerto)
         If symlink(Esclavo, Puerto) <> 0 Then Throw New InvalidOperationException("No se pudo enlazar " & Puerto)
-        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() IO.File.Delete(Puerto)
-        AddHandler Console.CancelKeyPress, Sub() IO.File.Delete(Puerto)
         Console.WriteLine("Limnígrafo en " & Puerto & " (" & Esclavo & ")")
 
         Dim Buf(30000) As Byte
@@ -83,6 +81,7 @@ Module Limnigrafo
                 Threading.Thread.Sleep(50)
                 Continue Do
             End If
+            Console.WriteLine(Comando.ToString())
             Dim Respuesta() As Byte = Encoding.ASCII.GetBytes(Responder(Comando.ToString()))
             write(Maestro, Respuesta, New IntPtr(Respuesta.Length))
         Loop
