@@ -6,47 +6,12 @@ Imports Microsoft.Win32
 ''' with the stand-in answering on the tests' link.
 ''' </summary>
 Public Class LimnigrafoTests
-    Private Const Clave As String = "HKEY_CURRENT_USER\Software\Lorbetra\LF-Link 10 2.1"
     Private Const Enlace_U As String = "UUUUUUUUUUUUUUUUUUUUUUUUUUUUUUUU"
 
     ' Two blocks: 20 m, unit 7, 15 min from 28/02/24 10:07 with three readings; 4 m, unit 3,
     ' 1 hora from 31/12/99 23:30 with two.
     Private Shared ReadOnly Dos_Bloques() As String = {"AA55", "0207", "020A", "071C", "0218", "0100", "0001", "0FFF",
                                                         "AA55", "0003", "0417", "1E1F", "0C63", "0010", "0020"}
-
-    Private Shared Sub Guardar_Puerto()
-        Using k As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\Lorbetra\LF-Link 10 2.1")
-            k.SetValue("firstTimeFlag", "ok")
-            k.SetValue("Com_PORT", Programa.Enlace)
-            k.Flush()
-        End Using
-    End Sub
-
-    ''' <summary>
-    ''' Starts the stand-in with these settings and the program as it starts with a saved port:
-    ''' Fondo's Load opens the port, Inicial checks the link and, when it answers, the Monitor opens.
-    ''' </summary>
-    Private Shared Sub Arrancar(ByVal ParamArray Ajustes() As String)
-        Programa.Iniciar_Limnigrafo(Ajustes)
-        Arrancar_Programa()
-    End Sub
-
-    Private Shared Sub Arrancar_Programa()
-        Guardar_Puerto()
-        Programa.EnPantalla(Sub()
-                                Programa.Formas.Fondo.Dispose()
-                                Programa.Mensajes.Clear()
-                                Programa.Respuesta = DialogResult.Yes
-                                NOLA.Datos_Salvados = 0
-                                Programa.Formas.Fondo.Show()
-                            End Sub)
-    End Sub
-
-    ' Lets the program run until the Monitor has read the status the n-th time, and returns it.
-    Private Shared Function Monitor(Optional ByVal Lecturas As Integer = 1) As Supervisor
-        Assert.True(Programa.Esperar(Function() Programa.Veces("L") >= Lecturas AndAlso Programa.Abierta(Of Supervisor)() IsNot Nothing))
-        Return Programa.Abierta(Of Supervisor)()
-    End Function
 
     <Fact>
     Public Sub Primer_inicio_crea_carpetas_registro_y_abre_Opciones()
@@ -63,16 +28,16 @@ Public Class LimnigrafoTests
                             End Sub)
         Assert.True(Directory.Exists(Path.Combine(Carpeta, "Datos")))
         Assert.True(Directory.Exists(Path.Combine(Carpeta, "Bak")))
-        Assert.Equal("ok", Registry.GetValue(Clave, "firstTimeFlag", Nothing))
-        Assert.Equal(Date.Today.ToString(), Registry.GetValue(Clave, "Instalado", Nothing))
-        Assert.Equal("COM1", Registry.GetValue(Clave, "Com_PORT", Nothing))
+        Assert.Equal("ok", Registry.GetValue(Programa.Clave, "firstTimeFlag", Nothing))
+        Assert.Equal(Date.Today.ToString(), Registry.GetValue(Programa.Clave, "Instalado", Nothing))
+        Assert.Equal("COM1", Registry.GetValue(Programa.Clave, "Com_PORT", Nothing))
     End Sub
 
     <Fact>
     Public Sub Enlace_establecido_abre_el_Monitor_con_el_estado()
-        Arrancar("--memoria", Programa.Imagen(Dos_Bloques), "--equipo", "7", "--alcance", "2", "--lectura", "123")
+        Programa.Arrancar("--memoria", Programa.Imagen(Dos_Bloques), "--equipo", "7", "--alcance", "2", "--lectura", "123")
         Programa.EnPantalla(Sub()
-                                Dim s As Supervisor = Monitor()
+                                Dim s As Supervisor = Programa.Monitor()
                                 Assert.Equal("007", s.Equipo.Text)
                                 Assert.Equal("20", s.Alcance.Text)
                                 Assert.Equal("615", s.Lectura.Text)
@@ -94,7 +59,7 @@ Public Class LimnigrafoTests
         Programa.Iniciar_Limnigrafo("--version", """" & Version & """")
         ' The stand-in of a logger that does not answer is stopped before the program starts.
         If Version = "LF-LINK 1.0" Then Process.Start("kill", "-STOP " & Programa.Pid_Limnigrafo()).WaitForExit()
-        Arrancar_Programa()
+        Programa.Arrancar_Programa()
         Programa.EnPantalla(Sub()
                                 Assert.True(Programa.Esperar(Function() Programa.Mensajes.Count > 0))
                                 Assert.StartsWith(Aviso, Programa.Mensajes(0))
@@ -107,9 +72,9 @@ Public Class LimnigrafoTests
 
     <Fact>
     Public Sub Opciones_guarda_el_puerto_elegido_y_vuelve_a_enlazar()
-        Arrancar()
+        Programa.Arrancar()
         Programa.EnPantalla(Sub()
-                                Monitor().Command1.PerformClick()
+                                Programa.Monitor().Command1.PerformClick()
                                 Dim Fondo As Fondo = Programa.Formas.Fondo
                                 ' Cancelar leaves the port and the link as they were.
                                 Fondo.IDC_SETUP.PerformClick()
@@ -122,13 +87,13 @@ Public Class LimnigrafoTests
                                 Assert.Equal({"Debe seleccionar un puerto de la lista."}, Programa.Mensajes)
                                 Assert.True(o.Visible)
                                 Assert.Equal(1, Programa.Veces("V"))
-                                Registry.SetValue(Clave, "Com_PORT", "COM1")
+                                Registry.SetValue(Programa.Clave, "Com_PORT", "COM1")
                                 o.ListBox1.SelectedItem = Programa.Enlace
                                 o.Boton_Aceptar.PerformClick()
-                                Monitor(2)
+                                Programa.Monitor(2)
                             End Sub)
         Assert.Equal(2, Programa.Veces("V"))
-        Assert.Equal(Programa.Enlace, Registry.GetValue(Clave, "Com_PORT", Nothing))
+        Assert.Equal(Programa.Enlace, Registry.GetValue(Programa.Clave, "Com_PORT", Nothing))
     End Sub
 
     <Theory>
@@ -139,41 +104,41 @@ Public Class LimnigrafoTests
         ' Clean memory; a word in use after the first empty one; only 5 empty words left.
         Dim Memorias()() As String = {Dos_Bloques, New String() {"AA55", "0207", "020A", "071C", "0218", "0100", "FFFF", "FFFF", "FFFF", "FFFF", "FFFF", "0200"},
                                       Enumerable.Repeat("0100", 4091).ToArray()}
-        Arrancar("--memoria", Programa.Imagen(Memorias(Caso)))
+        Programa.Arrancar("--memoria", Programa.Imagen(Memorias(Caso)))
         Programa.EnPantalla(Sub()
-                                Monitor().Pasar_Registro.PerformClick()
-                                Dim s As Supervisor = Monitor(2)
+                                Programa.Monitor().Pasar_Registro.PerformClick()
+                                Dim s As Supervisor = Programa.Monitor(2)
                                 Assert.Equal(Modo, s.Modo.Text)
                                 Assert.Equal(Libres, s.Registros_Disponibles.Text)
                                 Assert.Equal(s.Modo.Text = "Equipo en Modo REGISTRO", s.Pasar_Ajuste.Enabled And Not s.Programar_Fecha.Enabled)
                                 Assert.StartsWith(If(Aviso, "Se dispone a pasar al Modo REGISTRO."), Programa.Mensajes.Last())
                                 If s.Pasar_Ajuste.Enabled Then
                                     s.Pasar_Ajuste.PerformClick()
-                                    Assert.Equal("Equipo en Modo AJUSTE", Monitor(3).Modo.Text)
+                                    Assert.Equal("Equipo en Modo AJUSTE", Programa.Monitor(3).Modo.Text)
                                 End If
                             End Sub)
     End Sub
 
     <Fact>
     Public Sub Programar_Hora_cambia_la_hora_del_Monitor()
-        Arrancar()
+        Programa.Arrancar()
         Programa.EnPantalla(Sub()
-                                Monitor().Programar_Hora.PerformClick()
+                                Programa.Monitor().Programar_Hora.PerformClick()
                                 Dim p As Prog_Hora = Programa.Abierta(Of Prog_Hora)()
                                 Assert.Equal(CInt(NOLA.Status_Hora), p.Combo_Horas.SelectedIndex)
                                 p.Combo_Horas.SelectedIndex = 7
                                 p.Combo_Minutos.SelectedIndex = 5
                                 p.Boton_Aceptar.PerformClick()
-                                Assert.Equal("07:05", Monitor(2).Hora.Text)
+                                Assert.Equal("07:05", Programa.Monitor(2).Hora.Text)
                             End Sub)
         Assert.Contains("H07:05", Programa.Comandos())
     End Sub
 
     <Fact>
     Public Sub Programar_Fecha_ofrece_los_dias_del_mes_y_cambia_la_fecha_del_Monitor()
-        Arrancar()
+        Programa.Arrancar()
         Programa.EnPantalla(Sub()
-                                Monitor().Programar_Fecha.PerformClick()
+                                Programa.Monitor().Programar_Fecha.PerformClick()
                                 Dim p As Prog_Fecha = Programa.Abierta(Of Prog_Fecha)()
                                 Assert.Equal(NOLA.Status_Dia & "/" & NOLA.Status_Mes & "/" & NOLA.Status_Anio,
                                              Format(p.Combo_Dias.SelectedIndex + 1, "00") & "/" & Format(p.Combo_Meses.SelectedIndex + 1, "00") & "/" & p.Combo_Anios.Text)
@@ -193,21 +158,21 @@ Public Class LimnigrafoTests
                                 Assert.Equal(28, p.Combo_Dias.SelectedIndex)
                                 p.Combo_Anios.SelectedIndex = 28
                                 p.Boton_Aceptar.PerformClick()
-                                Assert.Equal("29/02/28", Monitor(2).Fecha.Text)
+                                Assert.Equal("29/02/28", Programa.Monitor(2).Fecha.Text)
                             End Sub)
         Assert.Contains("F29/02/28", Programa.Comandos())
     End Sub
 
     <Fact>
     Public Sub Programar_Intervalo_cambia_el_intervalo_del_Monitor()
-        Arrancar()
+        Programa.Arrancar()
         Programa.EnPantalla(Sub()
-                                Monitor().Programador_Intervalo.PerformClick()
+                                Programa.Monitor().Programador_Intervalo.PerformClick()
                                 Dim p As Prog_Intervalo = Programa.Abierta(Of Prog_Intervalo)()
                                 Assert.Equal(0, p.Intervalo.SelectedIndex)
                                 p.Intervalo.SelectedIndex = 4
                                 p.Boton_Aceptar.PerformClick()
-                                Assert.Equal("1 hora  ", Monitor(2).Intervalo.Text)
+                                Assert.Equal("1 hora  ", Programa.Monitor(2).Intervalo.Text)
                             End Sub)
         Assert.Contains("I4", Programa.Comandos())
     End Sub
@@ -228,9 +193,9 @@ Public Class LimnigrafoTests
     Public Sub Recolectar_datos_guarda_archivo_y_respaldo()
         Dim Carpeta As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "LF-Link 10")
         Dim Archivo As String = Path.Combine(Carpeta, "Datos", "recoleccion.csv")
-        Arrancar("--memoria", Programa.Imagen(Dos_Bloques))
+        Programa.Arrancar("--memoria", Programa.Imagen(Dos_Bloques))
         Programa.EnPantalla(Sub()
-                                Monitor().Command1.PerformClick()
+                                Programa.Monitor().Command1.PerformClick()
                                 Dim m As Memo = Recolectar(Archivo)
                                 Assert.Empty(Programa.Mensajes)
                                 Assert.Equal("Datos en: " & Archivo, m.Text1.Text)
@@ -250,9 +215,9 @@ Public Class LimnigrafoTests
 
     <Fact>
     Public Sub Borrar_la_Memoria_solo_tras_recolectar()
-        Arrancar("--memoria", Programa.Imagen(Dos_Bloques))
+        Programa.Arrancar("--memoria", Programa.Imagen(Dos_Bloques))
         Programa.EnPantalla(Sub()
-                                Monitor().Command1.PerformClick()
+                                Programa.Monitor().Command1.PerformClick()
                                 Dim Fondo As Fondo = Programa.Formas.Fondo
                                 Fondo.IDC_BORRAR.PerformClick()
                                 Assert.StartsWith("Para poder borrar la memoria, debe haberla leído previamente.", Programa.Mensajes.Single())
@@ -263,7 +228,7 @@ Public Class LimnigrafoTests
                                 Assert.Equal("La memoria ha sido borrada y verificada exitosamente.", Programa.Mensajes.Last())
                                 Assert.True(Programa.Esperar(Function() Programa.Abierta(Of Borrar_Memoria)() Is Nothing))
                                 Fondo.IDC_PROGRAMADOR.PerformClick()
-                                Assert.Equal("4096 Registros Disponibles", Monitor(Programa.Veces("L") + 1).Registros_Disponibles.Text)
+                                Assert.Equal("4096 Registros Disponibles", Programa.Monitor(Programa.Veces("L") + 1).Registros_Disponibles.Text)
                             End Sub)
         Assert.Contains("BBB", Programa.Comandos())
     End Sub
@@ -271,7 +236,7 @@ Public Class LimnigrafoTests
     <Fact>
     Public Sub Salir_restaura_el_modo_y_termina()
         Programa.Iniciar_Limnigrafo()
-        Guardar_Puerto()
+        Programa.Guardar_Puerto()
         ' The program ends itself (End), so it runs in a process of its own, worked by keyboard;
         ' the tests' own Fondo goes first, so that its window is the only one of that name.
         Programa.EnPantalla(Sub()

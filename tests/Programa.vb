@@ -2,6 +2,7 @@ Imports System.Collections.Concurrent
 Imports System.Diagnostics
 Imports System.Reflection
 Imports System.Threading
+Imports Microsoft.Win32
 
 ''' <summary>
 ''' Runs the program's own forms for the tests: all on one thread, on the display in DISPLAY,
@@ -10,6 +11,7 @@ Imports System.Threading
 ''' </summary>
 Friend Module Programa
     Public Const Enlace As String = "/dev/ttyUSBpruebas"
+    Public Const Clave As String = "HKEY_CURRENT_USER\Software\Lorbetra\LF-Link 10 2.1"
     Private ReadOnly Trabajos As New BlockingCollection(Of Action)()
     Private Hilo As Thread
     Private Vigia As System.Windows.Forms.Timer
@@ -165,5 +167,38 @@ Friend Module Programa
         Dim Ruta As String = Path.Combine(Path.GetTempPath(), "lflink-memoria.txt")
         File.WriteAllLines(Ruta, Palabras.Concat(Enumerable.Repeat("FFFF", 4096 - Palabras.Length)).Select(Function(w) w & " "))
         Return Ruta
+    End Function
+    Public Sub Guardar_Puerto()
+        Using k As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\Lorbetra\LF-Link 10 2.1")
+            k.SetValue("firstTimeFlag", "ok")
+            k.SetValue("Com_PORT", Enlace)
+            k.Flush()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Starts the stand-in with these settings and the program as it starts with a saved port:
+    ''' Fondo's Load opens the port, Inicial checks the link and, when it answers, the Monitor opens.
+    ''' </summary>
+    Public Sub Arrancar(ByVal ParamArray Ajustes() As String)
+        Iniciar_Limnigrafo(Ajustes)
+        Arrancar_Programa()
+    End Sub
+
+    Public Sub Arrancar_Programa()
+        Guardar_Puerto()
+        EnPantalla(Sub()
+                       Formas.Fondo.Dispose()
+                       Mensajes.Clear()
+                       Respuesta = DialogResult.Yes
+                       NOLA.Datos_Salvados = 0
+                       Formas.Fondo.Show()
+                   End Sub)
+    End Sub
+
+    ''' <summary>The Monitor, once it has read the status the n-th time.</summary>
+    Public Function Monitor(Optional ByVal Lecturas As Integer = 1) As Supervisor
+        Assert.True(Esperar(Function() Veces("L") >= Lecturas AndAlso Abierta(Of Supervisor)() IsNot Nothing))
+        Return Abierta(Of Supervisor)()
     End Function
 End Module
