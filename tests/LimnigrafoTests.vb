@@ -71,6 +71,31 @@ Public Class LimnigrafoTests
     End Sub
 
     <Fact>
+    Public Sub Puerto_que_no_abre_lleva_a_Opciones()
+        Programa.Iniciar_Limnigrafo()
+        Programa.Guardar_Puerto()
+        Registry.SetValue(Programa.Clave, "Com_PORT", "/dev/ttyUSBninguno")
+        ' Fondo's Load waits in Opciones until a port that opens is chosen there.
+        Programa.Usuario = Sub()
+                               Dim o As Opciones = Programa.Abierta(Of Opciones)()
+                               If o Is Nothing OrElse Not o.Visible Then Return
+                               o.ListBox1.SelectedItem = Programa.Enlace
+                               o.Boton_Aceptar.PerformClick()
+                           End Sub
+        Try
+            Programa.EnPantalla(Sub()
+                                    Programa.Formas.Fondo.Dispose()
+                                    Programa.Formas.Fondo.Show()
+                                    Programa.Monitor()
+                                End Sub)
+        Finally
+            Programa.Usuario = Nothing
+        End Try
+        Assert.Equal(Programa.Enlace, Registry.GetValue(Programa.Clave, "Com_PORT", Nothing))
+        Assert.Equal(1, Programa.Veces("V"))
+    End Sub
+
+    <Fact>
     Public Sub Opciones_guarda_el_puerto_elegido_y_vuelve_a_enlazar()
         Programa.Arrancar()
         Programa.EnPantalla(Sub()

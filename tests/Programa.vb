@@ -24,6 +24,8 @@ Friend Module Programa
     Public Respuesta As DialogResult = DialogResult.Yes
     ''' <summary>What a file dialog is given: a file name, or Nothing to cancel it.</summary>
     Public Archivo_Elegido As String
+    ''' <summary>What a user does meanwhile, on each look at the screen, if anything.</summary>
+    Public Usuario As Action
 
     ''' <summary>The program's forms, as its own code reaches them.</summary>
     Public ReadOnly Property Formas As Global.LFLink_10_21.My.MyProject.MyForms
@@ -79,8 +81,10 @@ Friend Module Programa
         Return True
     End Function
 
-    ' Closes each message box with Respuesta, keeping its text, and fills in each file dialog.
+    ' Closes each message box with Respuesta, keeping its text, fills in each file dialog and
+    ' lets Usuario act.
     Private Sub Atender_Dialogos(ByVal sender As Object, ByVal e As EventArgs)
+        If Usuario IsNot Nothing Then Usuario()
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not f.Visible Then Continue For
             If f.GetType().Name = "MessageBoxForm" Then
@@ -150,6 +154,7 @@ Friend Module Programa
     Public Sub Detener_Limnigrafo()
         If Limnigrafo IsNot Nothing AndAlso Not Limnigrafo.HasExited Then Limnigrafo.Kill()
         Limnigrafo = Nothing
+        File.Delete(Enlace)
     End Sub
 
     ''' <summary>The commands the stand-in has received, or Nothing before it is ready.</summary>
