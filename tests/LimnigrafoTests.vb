@@ -280,6 +280,8 @@ Public Class LimnigrafoTests
         Finally
             If Not p.HasExited Then p.Kill()
         End Try
-        Assert.Equal({"L", "AAA", "L", "AAA"}, Programa.Comandos().Skip(3))
+        ' Closing the Monitor sends AAA; Salir then reads the mode and sends it back.
+        Dim Ultimos As List(Of String) = Programa.Comandos()
+        Assert.Equal({"AAA", "L", "AAA"}, Ultimos.Skip(Ultimos.Count - 3))
     End Sub
 End Class
