@@ -152,7 +152,10 @@ Friend Module Programa
     End Function
 
     Public Sub Detener_Limnigrafo()
-        If Limnigrafo IsNot Nothing AndAlso Not Limnigrafo.HasExited Then Limnigrafo.Kill()
+        If Limnigrafo IsNot Nothing AndAlso Not Limnigrafo.HasExited Then
+            Limnigrafo.Kill()
+            Limnigrafo.WaitForExit()
+        End If
         Limnigrafo = Nothing
         File.Delete(Enlace)
     End Sub
