@@ -73,8 +73,6 @@ Public Class LimnigrafoTests
     <Fact>
     Public Sub Puerto_que_no_abre_lleva_a_Opciones()
         Programa.Iniciar_Limnigrafo()
-        Programa.Guardar_Puerto()
-        Registry.SetValue(Programa.Clave, "Com_PORT", "/dev/ttyUSBninguno")
         ' Fondo's Load waits in Opciones until a port that opens is chosen there.
         Programa.Usuario = Sub()
                                Dim o As Opciones = Programa.Abierta(Of Opciones)()
@@ -83,11 +81,8 @@ Public Class LimnigrafoTests
                                o.Boton_Aceptar.PerformClick()
                            End Sub
         Try
-            Programa.EnPantalla(Sub()
-                                    Programa.Formas.Fondo.Dispose()
-                                    Programa.Formas.Fondo.Show()
-                                    Programa.Monitor()
-                                End Sub)
+            Programa.Arrancar_Programa("/dev/ttyUSBninguno")
+            Programa.EnPantalla(Sub() Programa.Monitor())
         Finally
             Programa.Usuario = Nothing
         End Try

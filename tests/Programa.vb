@@ -176,10 +176,11 @@ Friend Module Programa
         File.WriteAllLines(Ruta, Palabras.Concat(Enumerable.Repeat("FFFF", 4096 - Palabras.Length)).Select(Function(w) w & " "))
         Return Ruta
     End Function
-    Public Sub Guardar_Puerto()
+    ''' <summary>Saves the port as the program does, written through for a program of its own.</summary>
+    Public Sub Guardar_Puerto(Optional ByVal Puerto As String = Enlace)
         Using k As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\Lorbetra\LF-Link 10 2.1")
             k.SetValue("firstTimeFlag", "ok")
-            k.SetValue("Com_PORT", Enlace)
+            k.SetValue("Com_PORT", Puerto)
             k.Flush()
         End Using
     End Sub
@@ -193,8 +194,8 @@ Friend Module Programa
         Arrancar_Programa()
     End Sub
 
-    Public Sub Arrancar_Programa()
-        Guardar_Puerto()
+    Public Sub Arrancar_Programa(Optional ByVal Puerto As String = Enlace)
+        Guardar_Puerto(Puerto)
         EnPantalla(Sub()
                        Formas.Fondo.Dispose()
                        Mensajes.Clear()

@@ -106,6 +106,15 @@ Module Limnigrafo
         Return i
     End Function
 
+    ' The checksum of the status line and of the dump: the sum of the character codes.
+    Private Function Suma_De_Codigos(ByVal Texto As String) As Long
+        Dim Suma As Long = 0
+        For Each ch As Char In Texto
+            Suma += AscW(ch)
+        Next
+        Return Suma
+    End Function
+
     Private Function Dos(ByVal Valor As Integer) As String
         Return Valor.ToString("00")
     End Function
@@ -130,11 +139,7 @@ Module Limnigrafo
                     Dos(Ahora.Day) & "/" & Dos(Ahora.Month) & "/" & Dos(Ahora.Year Mod 100) & " " &
                     Dos(Ahora.Hour) & ":" & Dos(Ahora.Minute) & " " & Intervalos(Intervalo) & " " & Modo & " " &
                     EnUso.ToString("0000")
-                Dim Suma As Integer = 0
-                For Each ch As Char In s
-                    Suma += AscW(ch)
-                Next
-                Return s & (Suma Mod 10000).ToString("0000") & vbCrLf
+                Return s & (Suma_De_Codigos(s) Mod 10000).ToString("0000") & vbCrLf
             Case Cmd = "AAA"
                 Modo = "AJ"
                 Return "OK" & vbCrLf
@@ -154,11 +159,7 @@ Module Limnigrafo
                 For Each w As Integer In Memoria
                     d.Append(w.ToString("X4")).Append(" ")
                 Next
-                Dim Suma As Long = 0
-                For Each ch As Char In d.ToString()
-                    Suma += AscW(ch)
-                Next
-                Return d.ToString() & ((Suma Mod 65536) Mod 10000).ToString("0000") & " " & vbCrLf
+                Return d.ToString() & ((Suma_De_Codigos(d.ToString()) Mod 65536) Mod 10000).ToString("0000") & " " & vbCrLf
             Case Cmd = "BBB" AndAlso Modo = "AJ"
                 For i As Integer = 0 To 4095
                     Memoria(i) = &HFFFF
