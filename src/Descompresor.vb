@@ -109,6 +109,7 @@ Salir:
         Exit Sub
 
 ErrorDescompresion:
+        FileClose()
         ' Error 61 is disk full, and the message tells the user the collected data are still in
         ' the chosen file.
         If Err.Number = 61 Then
@@ -144,8 +145,8 @@ ErrorDescompresion:
 
     Private Sub Descompresor_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ChDir(GenDirDato)
-        If Not Dir("AMORTI.TMP") = "" Then
-            Kill("AMORTI.TMP")
+        If Not Dir(GenDirBak & "\AMORTI.TMP") = "" Then
+            Kill(GenDirBak & "\AMORTI.TMP")
         End If
 
         Fondo.IDC_PROGRAMADOR.Enabled = True

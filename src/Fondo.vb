@@ -261,7 +261,7 @@ Friend Class Fondo
                 noOk = True
                 Exit Do
             End If
-            If Not (charOk Like "*" & temp & "*") Then
+            If InStr(charOk, temp) = 0 Then
                 noOk = True
                 Exit Do
             End If
@@ -270,6 +270,7 @@ Friend Class Fondo
         If noOk Then Return "notOk"
         Return "ok"
 fEx:
+        FileClose((indice))
         Return "notOk"
 
     End Function

@@ -135,6 +135,8 @@ siguiente:
                 Exit Sub
         End Select
         ProgressBar1.Visible = True
+        ' Closing is refused until the dump has been received.
+        noPuedoSalir = True
         'send command 
         Comunicacion.serie.Write("DDD")
         ProgressBar1.Minimum = 0
@@ -251,6 +253,10 @@ siguiente:
             Debug.Print("checksum wrong")
             Tiene_Tipo = False
             MsgBox("Hubo un problema durante la recepción", MsgBoxStyle.Exclamation, "Checksum wrong")
+            ' Nothing is saved from a dump that fails the checksum.
+            Command1.Enabled = True
+            ProgressBar1.Visible = False
+            Exit Sub
         End If
 
 

@@ -59,7 +59,7 @@ Module NOLA
 
         '***************************************************************
         'obtiene el byte del alcance
-        valor = CShort(Val("&H" & Memoria(i)) And &HFF00S) / 256
+        valor = CShort(Val("&H" & Memoria(i)) And &HFF00S) / 256 And &HFF
         If valor > 2 Then
             i = iniciobloque + 1
             Return False
@@ -68,7 +68,7 @@ Module NOLA
         '***************************************************************
         'obtiene el byte del intervalo y el de la hora
         i += 1
-        valor = CShort(Val("&H" & Memoria(i)) And &HFF00S) / 256
+        valor = CShort(Val("&H" & Memoria(i)) And &HFF00S) / 256 And &HFF
         If valor > 6 Then
             i = iniciobloque + 1
             Return False
@@ -84,7 +84,7 @@ Module NOLA
         '***************************************************************
         'obtiene el byte de los minutos y el del dia
         i += 1
-        valor = CShort(Val("&H" & Memoria(i)) And &HFF00S) / 256
+        valor = CShort(Val("&H" & Memoria(i)) And &HFF00S) / 256 And &HFF
         If valor > 59 Then
             i = iniciobloque + 1
             Return False
@@ -100,7 +100,7 @@ Module NOLA
         '***************************************************************
         'obtiene el byte del mes y el del año
         i += 1
-        valor = CShort(Val("&H" & Memoria(i)) And &HFF00S) / 256
+        valor = CShort(Val("&H" & Memoria(i)) And &HFF00S) / 256 And &HFF
         If valor > 12 Then
             i = iniciobloque + 1
             Return False
@@ -585,7 +585,7 @@ fin:
 
         Exit Sub
 terror:
-        ' Other error numbers are raised again. This path closes all files but leaves the temp
+        ' Other error numbers are raised again. Every path closes all files but leaves the temp
         ' files in place.
         Err_Num = Err.Number
 
@@ -611,6 +611,7 @@ terror:
                 Mediciones = Mediciones & "NO SE HAN PODIDO GUARDAR LOS DATOS !!!" & ControlChars.Lf
             Case Else
                 On Error GoTo 0
+                FileClose()
                 Error Err_Num
         End Select
 

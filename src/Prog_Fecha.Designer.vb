@@ -186,7 +186,7 @@ Partial Class Prog_Fecha
         '
         'Prog_Fecha
         '
-        Me.AcceptButton = Me.Boton_Cancelar
+        Me.AcceptButton = Me.Boton_Aceptar
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))

@@ -201,6 +201,7 @@ Friend Class Supervisor
                 Leer_Estado()
             Case "NC" & vbCrLf
                 Call misVentanas.ventanaNC()
+                myError = True 'Hubo un problema
             Case "??" & vbCrLf
                 Call misVentanas.ventanaPregPreg()
             Case "PE" & vbCrLf

@@ -1,3 +1,5 @@
+Imports System.Diagnostics
+
 ''' <summary>
 ''' The jobs that work on files alone, through the program's own forms: expanding a backup
 ''' (Menú/Mantenimiento/Descomprimir) and viewing a saved file (Menú/Visualizar).
@@ -35,6 +37,10 @@ Public Class ArchivosTests
                                 Programa.Archivo_Elegido = Corto
                                 d.Command1.PerformClick()
                                 Assert.Equal({"Ocurrio un error durante la descompresión." & vbLf & "Probablemente el archivo seleccionado no sea valido."}, Programa.Mensajes)
+                                ' The short file is closed again: no descriptor of this process points to it.
+                                Dim Descriptores As Process = Process.Start(New ProcessStartInfo("find", "/proc/" & Process.GetCurrentProcess().Id & "/fd -lname """ & Corto & """") With {
+                                                                                .UseShellExecute = False, .RedirectStandardOutput = True})
+                                Assert.Equal("", Descriptores.StandardOutput.ReadToEnd())
                                 Assert.False(File.Exists(Path.Combine(Carpeta, "Expand_corto.$%c")))
                                 d.Close()
                             End Sub)

@@ -148,7 +148,8 @@ Public Class LimnigrafoTests
                                 Assert.Equal(CInt(NOLA.Status_Hora), p.Combo_Horas.SelectedIndex)
                                 p.Combo_Horas.SelectedIndex = 7
                                 p.Combo_Minutos.SelectedIndex = 5
-                                p.Boton_Aceptar.PerformClick()
+                                ' Enter in the list confirms the time chosen.
+                                Programa.Pulsar_Enter(p.Combo_Minutos)
                                 Assert.Equal("07:05", Programa.Monitor(2).Hora.Text)
                             End Sub)
         Assert.Contains("H07:05", Programa.Comandos())
@@ -191,7 +192,8 @@ Public Class LimnigrafoTests
                                 Dim p As Prog_Intervalo = Programa.Abierta(Of Prog_Intervalo)()
                                 Assert.Equal(0, p.Intervalo.SelectedIndex)
                                 p.Intervalo.SelectedIndex = 4
-                                p.Boton_Aceptar.PerformClick()
+                                ' Enter in the list confirms the interval chosen.
+                                Programa.Pulsar_Enter(p.Intervalo)
                                 Assert.Equal("1 hora  ", Programa.Monitor(2).Intervalo.Text)
                             End Sub)
         Assert.Contains("I4", Programa.Comandos())
@@ -214,14 +216,39 @@ Public Class LimnigrafoTests
         Dim Carpeta As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "LF-Link 10")
         Dim Archivo As String = Path.Combine(Carpeta, "Datos", "recoleccion.csv")
         Programa.Arrancar("--memoria", Programa.Imagen(Dos_Bloques))
-        Programa.EnPantalla(Sub()
-                                Programa.Monitor().Command1.PerformClick()
-                                Dim m As Memo = Recolectar(Archivo)
-                                Assert.Empty(Programa.Mensajes)
-                                Assert.Equal("Datos en: " & Archivo, m.Text1.Text)
-                                Assert.Equal(File.ReadAllLines(Path.Combine(Carpeta, "Bak", "temp.tmp")), m.List1.Items.Cast(Of String)())
-                                m.Close()
-                            End Sub)
+        ' The logger pauses once it has agreed to the dump, and the user tries to close the window
+        ' while the dump is awaited; it stays open and the dump goes on when the logger resumes.
+        Dim Enlaces As Integer = Integer.MaxValue
+        Dim Detenido As Boolean = False
+        Dim Cerrada As Boolean = True
+        Programa.Usuario = Sub()
+                               Dim m As Memo = Programa.Abierta(Of Memo)()
+                               If m Is Nothing Then Return
+                               If m.Command1.Enabled Then Enlaces = Programa.Veces(Enlace_U)
+                               If Programa.Veces(Enlace_U) <= Enlaces Then Return
+                               If Not Detenido Then
+                                   Process.Start("kill", "-STOP " & Programa.Pid_Limnigrafo()).WaitForExit()
+                                   Detenido = True
+                               ElseIf m.Label1.Text = "Recibiendo ..." Then
+                                   Programa.Usuario = Nothing
+                                   m.Close()
+                                   Cerrada = m.IsDisposed
+                                   Process.Start("kill", "-CONT " & Programa.Pid_Limnigrafo()).WaitForExit()
+                               End If
+                           End Sub
+        Try
+            Programa.EnPantalla(Sub()
+                                    Programa.Monitor().Command1.PerformClick()
+                                    Dim m As Memo = Recolectar(Archivo)
+                                    Assert.False(Cerrada)
+                                    Assert.Empty(Programa.Mensajes)
+                                    Assert.Equal("Datos en: " & Archivo, m.Text1.Text)
+                                    Assert.Equal(File.ReadAllLines(Path.Combine(Carpeta, "Bak", "temp.tmp")), m.List1.Items.Cast(Of String)())
+                                    m.Close()
+                                End Sub)
+        Finally
+            Programa.Usuario = Nothing
+        End Try
         Dim Lineas() As String = File.ReadAllLines(Archivo)
         Assert.Equal({"Cantidad de bloques de datos:  2", "Cantidad total de lecturas registradas:  5", "Cantidad de lugares vacíos:  4081"}, Lineas.Skip(4).Take(3))
         Assert.Equal({"28/02/24  ;10:15;1280", "28/02/24  ;10:30;5", "28/02/24  ;10:45;20475"}, Lineas.Skip(20).Take(3))

@@ -37,12 +37,11 @@ Public Class NOLATests
     <Fact>
     Public Sub Check_Bloque_rechaza_un_encabezado_al_final_de_la_memoria()
         Cargar_Memoria()
-        For Each i0 As Short In New Short() {4090, 4091}
-            NOLA.Memoria(i0) = "AA55 "
-            For k As Integer = 1 To 4 : NOLA.Memoria(i0 + k) = "0000 " : Next
-        Next
+        NOLA.Memoria(4090) = "AA55 "
+        For k As Integer = 1 To 4 : NOLA.Memoria(4090 + k) = "0000 " : Next
         Dim i As Short = 4090
         Assert.True(NOLA.Check_Bloque(i))
+        NOLA.Memoria(4091) = "AA55 "
         i = 4091
         Assert.False(NOLA.Check_Bloque(i))
         Assert.Equal(4092S, i)

@@ -160,6 +160,15 @@ Friend Module Programa
         File.Delete(Enlace)
     End Sub
 
+    ''' <summary>
+    ''' Gives the control the focus and hands it Enter as the program's message loop hands it a key
+    ''' press, so that the form's own key handling takes it.
+    ''' </summary>
+    Public Sub Pulsar_Enter(ByVal Foco As Control)
+        Foco.Focus()
+        Foco.PreProcessMessage(Message.Create(Foco.Handle, &H100, New IntPtr(Keys.Enter), IntPtr.Zero))
+    End Sub
+
     ''' <summary>The commands the stand-in has received, or Nothing before it is ready.</summary>
     Public Function Comandos() As List(Of String)
         SyncLock Recibidos
