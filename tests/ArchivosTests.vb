@@ -52,9 +52,7 @@ Public Class ArchivosTests
         ' A file the program writes, with its accents and ";"; one with a quote; one with a
         ' character outside the program's list; one of another extension.
         Dim Guardado As String = Path.Combine(Carpeta, "datos.csv")
-        For i As Integer = 0 To 4095
-            NOLA.Memoria(i) = If(i < 6, {"AA55 ", "0207 ", "020A ", "071C ", "0218 ", "0100 "}(i), "FFFF ")
-        Next
+        Programa.Cargar_Memoria("AA55", "0207", "020A", "071C", "0218", "0100")
         NOLA.Guarda_En_Archivo(Guardado, ";"c)
         File.WriteAllText(Path.Combine(Carpeta, "comillas.txt"), "Equipo ""7""" & vbCrLf)
         File.WriteAllText(Path.Combine(Carpeta, "signo.txt"), "Equipo $7" & vbCrLf)

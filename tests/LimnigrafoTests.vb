@@ -58,7 +58,7 @@ Public Class LimnigrafoTests
     Public Sub Enlace_fallido_lo_avisa(ByVal Version As String, ByVal Aviso As String)
         Programa.Iniciar_Limnigrafo("--version", """" & Version & """")
         ' The stand-in of a logger that does not answer is stopped before the program starts.
-        If Version = "LF-LINK 1.0" Then Process.Start("kill", "-STOP " & Programa.Pid_Limnigrafo()).WaitForExit()
+        If Version = "LF-LINK 1.0" Then Programa.Senal_Limnigrafo("STOP")
         Programa.Arrancar_Programa()
         Programa.EnPantalla(Sub()
                                 Assert.True(Programa.Esperar(Function() Programa.Mensajes.Count > 0))
@@ -227,13 +227,13 @@ Public Class LimnigrafoTests
                                If m.Command1.Enabled Then Enlaces = Programa.Veces(Enlace_U)
                                If Programa.Veces(Enlace_U) <= Enlaces Then Return
                                If Not Detenido Then
-                                   Process.Start("kill", "-STOP " & Programa.Pid_Limnigrafo()).WaitForExit()
+                                   Programa.Senal_Limnigrafo("STOP")
                                    Detenido = True
                                ElseIf m.Label1.Text = "Recibiendo ..." Then
                                    Programa.Usuario = Nothing
                                    m.Close()
                                    Cerrada = m.IsDisposed
-                                   Process.Start("kill", "-CONT " & Programa.Pid_Limnigrafo()).WaitForExit()
+                                   Programa.Senal_Limnigrafo("CONT")
                                End If
                            End Sub
         Try

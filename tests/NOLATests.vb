@@ -9,12 +9,6 @@ Imports System.IO
 ''' </summary>
 Public Class NOLATests
 
-    Private Shared Sub Cargar_Memoria(ByVal ParamArray Palabras() As String)
-        For i As Integer = 0 To 4095
-            NOLA.Memoria(i) = If(i < Palabras.Length, Palabras(i), "FFFF") & " "
-        Next
-    End Sub
-
     <Theory>
     <InlineData("AA55", "0207", "060A", "3B1F", "0C63", True, 5)>
     <InlineData("AA56", "0207", "060A", "3B1F", "0C63", False, 1)>

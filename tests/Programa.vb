@@ -147,9 +147,17 @@ Friend Module Programa
         Return Application.OpenForms.OfType(Of T)().FirstOrDefault()
     End Function
 
-    Public Function Pid_Limnigrafo() As Integer
-        Return Limnigrafo.Id
-    End Function
+    ''' <summary>Sends the stand-in a signal, as "STOP" to pause it or "CONT" to resume it.</summary>
+    Public Sub Senal_Limnigrafo(ByVal Senal As String)
+        Process.Start("kill", "-" & Senal & " " & Limnigrafo.Id).WaitForExit()
+    End Sub
+
+    ''' <summary>Fills the program's memory image with these words, then empty ones.</summary>
+    Public Sub Cargar_Memoria(ByVal ParamArray Palabras() As String)
+        For i As Integer = 0 To 4095
+            NOLA.Memoria(i) = If(i < Palabras.Length, Palabras(i), "FFFF") & " "
+        Next
+    End Sub
 
     Public Sub Detener_Limnigrafo()
         If Limnigrafo IsNot Nothing AndAlso Not Limnigrafo.HasExited Then
