@@ -34,15 +34,15 @@ Friend Class Borrar_Memoria
 		sDesHabilitar()
 
         Dim comando As String
-        Dim literales As Short
+        Dim Largo_Respuesta As Short
 
         comando = New String("U", 32)
-        literales = 4
-        resp = Enviar_Comando(comando, literales)
+        Largo_Respuesta = 4
+        resp = Enviar_Comando(comando, Largo_Respuesta)
 
         comando = "L"
-        literales = 49
-        resp = Enviar_Comando(comando, literales)
+        Largo_Respuesta = 49
+        resp = Enviar_Comando(comando, Largo_Respuesta)
 
         Espera_Entre_Comandos()
 
@@ -177,26 +177,26 @@ Friend Class Borrar_Memoria
 	Private Sub Borrar_Memoria_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Dim resp As String
         Dim comando As String
-        Dim literales As Short
+        Dim Largo_Respuesta As Short
 
         Fondo.Cursor = System.Windows.Forms.Cursors.WaitCursor
 
         comando = "L"
-        literales = 49
-        resp = Enviar_Comando(comando, literales)
+        Largo_Respuesta = 49
+        resp = Enviar_Comando(comando, Largo_Respuesta)
 
         Backup_Modo = Mid(resp, 37, 2)
 
         If Backup_Modo = "AJ" Then
             comando = "AAA"
-            literales = 4
-            resp = Enviar_Comando(comando, literales)
+            Largo_Respuesta = 4
+            resp = Enviar_Comando(comando, Largo_Respuesta)
         End If
 
         If Backup_Modo = "RE" Then
             comando = "RRR"
-            literales = 4
-            resp = Enviar_Comando(comando, literales)
+            Largo_Respuesta = 4
+            resp = Enviar_Comando(comando, Largo_Respuesta)
         End If
 
         Fondo.IDC_MEMO.Enabled = True

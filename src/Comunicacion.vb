@@ -39,13 +39,13 @@ Friend Class Comunicacion
 	''' <summary>
 	''' Keeps the form minimized so it stays out of sight.
 	''' </summary>
-	Private Sub Comunic_Paint(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+	Private Sub Comunicacion_Paint(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
 		If Not (Me.WindowState = System.Windows.Forms.FormWindowState.Minimized) Then
 			Me.WindowState = System.Windows.Forms.FormWindowState.Minimized
 		End If
 	End Sub
 
-    Private Sub Comunic_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub Comunicacion_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Dim cancel As Boolean = eventArgs.Cancel
         Dim closeReason As System.Windows.Forms.CloseReason = eventArgs.CloseReason
 
@@ -60,7 +60,7 @@ Friend Class Comunicacion
         eventArgs.Cancel = cancel
     End Sub
 
-    Private Sub Comunic_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub Comunicacion_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         If serie.IsOpen Then serie.Close()
     End Sub
 

@@ -10,7 +10,7 @@ Friend Class Descompresor
 	Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
         Dim DATO As String = ""
         Dim RESP As Integer
-        Dim Pto As Integer
+        Dim Slash_Pos As Integer
         Dim linea As String
         Dim Mensaje As String
 
@@ -18,21 +18,21 @@ Friend Class Descompresor
         On Error GoTo Salir
         If CommonDialog1Open.ShowDialog = Windows.Forms.DialogResult.OK Then
             On Error GoTo 0
-            Dim Aquel As String = CommonDialog1Open.FileName
+            Dim Archivo_Origen As String = CommonDialog1Open.FileName
 
             ProgressBar1.Visible = True
             ProgressBar1.Minimum = 0
             ProgressBar1.Value = 0
 
-            ' Pto ends at the last path separator, or stays 0 if the path has none.
-            For f As Integer = 1 To Len(Aquel)
-                If (Mid(Aquel, f, 1) = IO.Path.DirectorySeparatorChar) Then
-                    Pto = f
+            ' Slash_Pos ends at the last path separator, or stays 0 if the path has none.
+            For f As Integer = 1 To Len(Archivo_Origen)
+                If (Mid(Archivo_Origen, f, 1) = IO.Path.DirectorySeparatorChar) Then
+                    Slash_Pos = f
                 End If
             Next
 
-            ' For "C:\d\m.txt", Pto is 5 and the copy becomes "C:\d\Expand_m.txt".
-            Dim Expandido As String = Mid(Aquel, 1, Pto) & "Expand_" & Mid(Aquel, Pto + 1)
+            ' For "C:\d\m.txt", Slash_Pos is 5 and the copy becomes "C:\d\Expand_m.txt".
+            Dim Expandido As String = Mid(Archivo_Origen, 1, Slash_Pos) & "Expand_" & Mid(Archivo_Origen, Slash_Pos + 1)
 
             Label1.Text = "Archivo: " & Expandido
             Label1.Visible = True
@@ -48,7 +48,7 @@ Friend Class Descompresor
 
             ProgressBar1.Maximum = 4095
 
-            FileOpen(nfa, Aquel, OpenMode.Input)
+            FileOpen(nfa, Archivo_Origen, OpenMode.Input)
 
             ' Exactly 4096 lines are read, so a shorter file raises an error and jumps to
             ' ErrorDescompresion.
@@ -75,29 +75,29 @@ Friend Class Descompresor
 
             FileOpen(nfa_2, Expandido, OpenMode.Input)
 
-            Dim pto_2 As Integer
+            Dim nfa_temporal As Integer
 
-            pto_2 = FreeFile()
+            nfa_temporal = FreeFile()
 
             ' AMORTI.TMP is resolved against the current directory, which Load sets to GenDirBak.
-            FileOpen(pto_2, "AMORTI.TMP", OpenMode.Random)
+            FileOpen(nfa_temporal, "AMORTI.TMP", OpenMode.Random)
 
             While Not EOF(nfa_2)
                 linea = LineInput(nfa_2)
                 ' Each line is padded or cut to exactly 50 characters, so every record has the
                 ' same length.
                 DATO = Strings.Left(linea & Space(50), 50)
-                FilePut(pto_2, DATO)
+                FilePut(nfa_temporal, DATO)
             End While
 
             txtSalida.Clear()
 
             For a As Integer = 1 To 19
-                FileGet(pto_2, DATO, a)
+                FileGet(nfa_temporal, DATO, a)
                 txtSalida.Text = txtSalida.Text & DATO & vbNewLine
             Next
 
-            ' With no argument this closes every open file, both nfa_2 and pto_2.
+            ' With no argument this closes every open file, both nfa_2 and nfa_temporal.
             FileClose()
             On Error GoTo 0
             Label2.Text = "Listo."

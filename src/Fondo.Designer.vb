@@ -27,7 +27,7 @@ Partial Class Fondo
     Public WithEvents visualizar As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents IDC_SEPARADOR_1 As System.Windows.Forms.ToolStripSeparator
     Public WithEvents IDC_DESCOMPRIME As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents IDC_SUBTE As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents IDC_MANTENIMIENTO As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents IDC_SEPARADOR_2 As System.Windows.Forms.ToolStripSeparator
     Public WithEvents IDC_SALIR As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents IDC_MENU As System.Windows.Forms.ToolStripMenuItem
@@ -48,7 +48,7 @@ Partial Class Fondo
         Me.IDC_SEPARADOR_0 = New System.Windows.Forms.ToolStripSeparator()
         Me.visualizar = New System.Windows.Forms.ToolStripMenuItem()
         Me.IDC_SEPARADOR_1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.IDC_SUBTE = New System.Windows.Forms.ToolStripMenuItem()
+        Me.IDC_MANTENIMIENTO = New System.Windows.Forms.ToolStripMenuItem()
         Me.IDC_DESCOMPRIME = New System.Windows.Forms.ToolStripMenuItem()
         Me.IDC_SEPARADOR_2 = New System.Windows.Forms.ToolStripSeparator()
         Me.IDC_SALIR = New System.Windows.Forms.ToolStripMenuItem()
@@ -69,7 +69,7 @@ Partial Class Fondo
         '
         'IDC_MENU
         '
-        Me.IDC_MENU.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.IDC_PROGRAMADOR, Me.IDC_MEMO, Me.IDC_SETUP, Me.IDC_SEPARADOR_0, Me.visualizar, Me.IDC_SEPARADOR_1, Me.IDC_SUBTE, Me.IDC_SEPARADOR_2, Me.IDC_SALIR})
+        Me.IDC_MENU.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.IDC_PROGRAMADOR, Me.IDC_MEMO, Me.IDC_SETUP, Me.IDC_SEPARADOR_0, Me.visualizar, Me.IDC_SEPARADOR_1, Me.IDC_MANTENIMIENTO, Me.IDC_SEPARADOR_2, Me.IDC_SALIR})
         Me.IDC_MENU.MergeAction = System.Windows.Forms.MergeAction.Remove
         Me.IDC_MENU.Name = "IDC_MENU"
         Me.IDC_MENU.Size = New System.Drawing.Size(45, 20)
@@ -124,13 +124,13 @@ Partial Class Fondo
         Me.IDC_SEPARADOR_1.Size = New System.Drawing.Size(152, 6)
         Me.IDC_SEPARADOR_1.Visible = False
         '
-        'IDC_SUBTE
+        'IDC_MANTENIMIENTO
         '
-        Me.IDC_SUBTE.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.IDC_DESCOMPRIME})
-        Me.IDC_SUBTE.Name = "IDC_SUBTE"
-        Me.IDC_SUBTE.Size = New System.Drawing.Size(155, 22)
-        Me.IDC_SUBTE.Text = "M&antenimiento"
-        Me.IDC_SUBTE.Visible = False
+        Me.IDC_MANTENIMIENTO.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.IDC_DESCOMPRIME})
+        Me.IDC_MANTENIMIENTO.Name = "IDC_MANTENIMIENTO"
+        Me.IDC_MANTENIMIENTO.Size = New System.Drawing.Size(155, 22)
+        Me.IDC_MANTENIMIENTO.Text = "M&antenimiento"
+        Me.IDC_MANTENIMIENTO.Visible = False
         '
         'IDC_DESCOMPRIME
         '

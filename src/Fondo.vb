@@ -167,7 +167,7 @@ Friend Class Fondo
 
     Private Sub Fondo_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Dim inicio_tiempo As Long
-        Dim pipi As String
+        Dim mensaje As String
 
         Call NOLA.Main()
 
@@ -182,10 +182,10 @@ Friend Class Fondo
             ' The timeout is judged by elapsed time, and Inicial is shown even when the port
             ' failed to open.
             If System.Environment.TickCount - inicio_tiempo > 2000 Then
-                pipi = "El programa no puede abrir el puerto seleccionado (" & nombrePuertoSerie & ")" & vbLf
-                pipi = pipi & "Verifique que el puerto seleccionado sea el correcto y que no este siendo utilizado por otra aplicación." & vbLf
-                pipi = pipi & "Puede seleccionar otro puerto de comunicaciones desde desde Menú/Opciones."
-                MsgBox(pipi, MsgBoxStyle.Exclamation, Me.Text)
+                mensaje = "El programa no puede abrir el puerto seleccionado (" & nombrePuertoSerie & ")" & vbLf
+                mensaje = mensaje & "Verifique que el puerto seleccionado sea el correcto y que no este siendo utilizado por otra aplicación." & vbLf
+                mensaje = mensaje & "Puede seleccionar otro puerto de comunicaciones desde desde Menú/Opciones."
+                MsgBox(mensaje, MsgBoxStyle.Exclamation, Me.Text)
             End If
             Inicial.Show()
         End If

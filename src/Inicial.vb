@@ -28,18 +28,18 @@ Friend Class Inicial
         Timer1.Enabled = False
 
         Fondo.IDC_SEPARADOR_2.Visible = False
-        Fondo.IDC_SUBTE.Visible = False
+        Fondo.IDC_MANTENIMIENTO.Visible = False
 
         ' With no command-line argument, index 1 raises an error. The jump then skips the check
         ' and leaves the maintenance items hidden.
-        On Error GoTo DebeMostrarSubtitulo
+        On Error GoTo ChequearEnlace
 
         If (InStr(UCase(Environment.GetCommandLineArgs()(1)), "/MANTENIMIENTO") > 0) Then
             Fondo.IDC_SEPARADOR_2.Visible = True
-            Fondo.IDC_SUBTE.Visible = True
+            Fondo.IDC_MANTENIMIENTO.Visible = True
         End If
 
-DebeMostrarSubtitulo:
+ChequearEnlace:
         On Error GoTo 0
         Dim comando As String = New String("U"c, 32)
         ' The 4 matches the length of "OK" plus CR LF.

@@ -115,9 +115,9 @@ siguiente:
         Espere.Show()
         System.Windows.Forms.Application.DoEvents() 'ATENCIÓN
 
-        Dim endtasj As String = New String("U", 32) '32 caracteres U para Kronos! ATENCION
-        Dim maxReintentos As Short = 4
-        Dim respuesta As String = Enviar_Comando(endtasj, maxReintentos)
+        Dim comando As String = New String("U", 32) '32 caracteres U para Kronos! ATENCION
+        Dim largoRespuesta As Short = 4
+        Dim respuesta As String = Enviar_Comando(comando, largoRespuesta)
 
         Espera_Entre_Comandos()
         Espere.Close()
@@ -147,17 +147,17 @@ siguiente:
         'espera q se llene el buffer de 20487 o uil segundos
         Dim t_Inicial As Long = Environment.TickCount
         ' The dump is collected as it arrives: a tty holds fewer unread bytes than the whole dump.
-        Dim cadena_final1 As String = ""
+        Dim cadena_recibida As String = ""
         Do
             System.Windows.Forms.Application.DoEvents() 'ATENCIÓN
-            If Comunicacion.serie.BytesToRead > 0 Then cadena_final1 = cadena_final1 & Comunicacion.serie.ReadExisting()
+            If Comunicacion.serie.BytesToRead > 0 Then cadena_recibida = cadena_recibida & Comunicacion.serie.ReadExisting()
             ' Values above 20487 would exceed ProgressBar1.Maximum and throw, so the bar is not
             ' updated then.
-            If Len(cadena_final1) > 20487 Then
+            If Len(cadena_recibida) > 20487 Then
             Else
-                ProgressBar1.Value = Len(cadena_final1)
+                ProgressBar1.Value = Len(cadena_recibida)
             End If
-        Loop Until Len(cadena_final1) >= 20487 Or Math.Abs(Environment.TickCount - t_Inicial) > 40000 + 5000 'antes 40000
+        Loop Until Len(cadena_recibida) >= 20487 Or Math.Abs(Environment.TickCount - t_Inicial) > 40000 + 5000 'antes 40000
 
         noPuedoSalir = False
 
@@ -168,10 +168,10 @@ siguiente:
         Dim letra As Char
 
 
-        Leido = Len(cadena_final1) ' la data enviada por el Escalon
+        Leido = Len(cadena_recibida) ' la data enviada por el Escalon
         ' Padding with "*" keeps every 5-char Mid slice full. The padded chars are summed too.
-        Do While Len(cadena_final1) < 20487
-            cadena_final1 = cadena_final1 & "*"
+        Do While Len(cadena_recibida) < 20487
+            cadena_recibida = cadena_recibida & "*"
         Loop
         ' A short read only warns; processing continues and the checksum decides.
         If Leido < 20487 Then
@@ -181,7 +181,7 @@ siguiente:
 
         ' 20487 chars give 4098 records: 4096 data, the checksum, and a final 2-char record.
         For contador = 0 To 4097
-            Memoria(contador) = Mid(cadena_final1, (contador * 5) + 1, 5)
+            Memoria(contador) = Mid(cadena_recibida, (contador * 5) + 1, 5)
         Next contador
         Label1.Text = "Verificando ..."
         Refresh()
@@ -194,30 +194,30 @@ siguiente:
         ChDir(GenDirBak)
 
         Dim checksum As Long = 0
-        Dim hititem As Integer = 0
+        Dim posicion As Integer = 0
 
         ' Only the 4096 data records (4096 x 5 = 20480 chars) are summed. Record 4096 holds the
         ' expected checksum and is excluded.
-        For hititem = 1 To 20480
-            letra = Mid(cadena_final1, hititem, 1)
+        For posicion = 1 To 20480
+            letra = Mid(cadena_recibida, posicion, 1)
             number_temp = Asc(letra)
             checksum = checksum + number_temp
-        Next hititem
+        Next posicion
 
         Dim hexString As String = Hex(checksum)
         Debug.Print("checksum = " & checksum & ", hexString = " & hexString)
         Dim fullHex As String = Strings.Right(hexString, 4)
 
 
-        Dim Highbytehex As Char
-        Dim Lowbytehex As Char
-        Dim Highbyte As Char
-        Dim Lowbyte As Char
+        Dim Digito4 As Char
+        Dim Digito3 As Char
+        Dim Digito2 As Char
+        Dim Digito1 As Char
 
-        Highbytehex = Mid(fullHex, 4, 1)
-        Lowbytehex = Mid(fullHex, 3, 1)
-        Highbyte = Mid(fullHex, 2, 1)
-        Lowbyte = Mid(fullHex, 1, 1)
+        Digito4 = Mid(fullHex, 4, 1)
+        Digito3 = Mid(fullHex, 3, 1)
+        Digito2 = Mid(fullHex, 2, 1)
+        Digito1 = Mid(fullHex, 1, 1)
 
         Dim checksumtotalhex As String
         Dim combinachecksumhex As Long
@@ -226,7 +226,7 @@ siguiente:
 
         ' The weights 4096/256/16/1 read fullHex as a plain hex number, so this is the checksum
         ' mod 65536. Example: 107187 = &H1A2B3, fullHex "A2B3", gives 41651.
-        combinachecksumhex = 4096 * Val("&H" & Lowbyte) + 256 * Val("&H" & Highbyte) + 16 * Val("&H" & Lowbytehex) + Val("&H" & Highbytehex)
+        combinachecksumhex = 4096 * Val("&H" & Digito1) + 256 * Val("&H" & Digito2) + 16 * Val("&H" & Digito3) + Val("&H" & Digito4)
         combinachecksumhex1 = CStr(combinachecksumhex)
         ' Only the last four decimal digits are compared: 41651 becomes 1651. The device's value
         ' must follow the same rule.

@@ -292,37 +292,37 @@ Module NOLA
         ByRef separa As Char)
 
         Dim encab As String = ""
-        Dim Mediciones As String
+        Dim Mensaje As String
         Dim I As Integer
-        Dim H As Integer
+        Dim nfcom As Integer
         Dim D As Integer
         Dim L As String
-        Dim nfbak As Integer
+        Dim nfarchivo As Integer
         Dim nfdat As Integer
         Dim Err_Num As Integer
         Dim i0 As Short
-        Dim m0 As String
+        Dim hh0 As String
         Dim d0 As String
         Dim I1 As Short
         Dim Equipo As Integer
         Dim Intervalo As Integer
-        Dim Hh As Integer
+        Dim mm0 As Integer
         Dim ms0 As Integer
         Dim an0 As String
 
         On Error GoTo terror
 
         'Abre el archivo con el nombre pasado
-        nfbak = FreeFile()
-        FileOpen(nfbak, Nombre, OpenMode.Output)
+        nfarchivo = FreeFile()
+        FileOpen(nfarchivo, Nombre, OpenMode.Output)
 
         'Abre el archivo temporal con los detalles de mediciones realizadas
         nfdat = FreeFile()
         FileOpen(nfdat, "DAT$$TORVARIX.SELVARA", OpenMode.Output)
 
         'Abre el archivo temporal con los comentarios de las mediciones realizadas
-        H = FreeFile()
-        FileOpen(H, "COM$$TORVARIX.SELVARA", OpenMode.Output)
+        nfcom = FreeFile()
+        FileOpen(nfcom, "COM$$TORVARIX.SELVARA", OpenMode.Output)
 
         '================================================
         'CONTROLLING=====================================
@@ -338,7 +338,7 @@ Module NOLA
             If Memoria(I1) = "AA55 " Then
                 GoTo encabezado
             Else
-                PrintLine(H, "Encabezador de bloque inconsistente ")
+                PrintLine(nfcom, "Encabezador de bloque inconsistente ")
                 Err_Num = 255
                 GoTo datoerror
             End If
@@ -397,12 +397,12 @@ encabezado:
             PrintLine(nfdat, "Intervalo entre lecturas:  " & encab)
 
             'Almacena la hora del bloque
-            m0 = 255 And (Val("&H" & Memoria(I)))
+            hh0 = 255 And (Val("&H" & Memoria(I)))
 
 
             '=======================
             I += 1
-            Hh = CShort(Val("&H" & Memoria(I)) And &HFF00S) / 256
+            mm0 = CShort(Val("&H" & Memoria(I)) And &HFF00S) / 256
             d0 = 255 And (Val("&H" & Memoria(I)))
 
             '=======================
@@ -413,7 +413,7 @@ encabezado:
             encab = Right("00" & d0, 2) & "/" & Right("00" & ms0, 2)
             encab = encab & "/" & Right("00" & an0, 2) & "  "
 
-            encab = encab & Right("00" & m0, 2) & ":" & Right("00" & Hh, 2)
+            encab = encab & Right("00" & hh0, 2) & ":" & Right("00" & mm0, 2)
             'Termina la hora del bloque en encab
 
             PrintLine(nfdat, "Inicio del bloque:  " & encab)
@@ -421,13 +421,13 @@ encabezado:
             PrintLine(nfdat, "")
 
 
-            PrintLine(H, " ")
-            PrintLine(H, " ")
-            PrintLine(H, "Bloque de datos Nº:  " & CStr(Bloques))
-            PrintLine(H, " ")
+            PrintLine(nfcom, " ")
+            PrintLine(nfcom, " ")
+            PrintLine(nfcom, "Bloque de datos Nº:  " & CStr(Bloques))
+            PrintLine(nfcom, " ")
 
         Else
-            PrintLine(H, "Encabezador de bloque inconsistente ")
+            PrintLine(nfcom, "Encabezador de bloque inconsistente ")
             Err_Num = 255
             GoTo datoerror
         End If
@@ -443,14 +443,14 @@ datos:
             ' The time is advanced before printing, so the first reading falls on the first
             ' interval boundary after the block start. For example, 10:07 with 15 minutes gives
             ' 10:15.
-            SiguienteMomentoMedida(d0, ms0, an0, m0, Hh, Intervalo)
+            SiguienteMomentoMedida(d0, ms0, an0, hh0, mm0, Intervalo)
             encab = Right("00" & d0, 2) & "/" & Right("00" & ms0, 2)
 
             encab = encab & "/" & Right("00" & an0, 2) & "  "
             encab = encab & separa
 
 
-            encab = encab & Right("00" & m0, 2) & ":" & Right("00" & Hh, 2)
+            encab = encab & Right("00" & hh0, 2) & ":" & Right("00" & mm0, 2)
 
             PrintLine(nfdat, encab & separa & Val("&H" & Memoria(I1)) * D)
             I1 += 1
@@ -458,7 +458,7 @@ datos:
             ' Index 4096 is past the last word read, so the current block is flushed and the scan
             ' ends.
             If I1 = 4096 Then
-                PrintLine(H, "Datos Del Bloque:  " & CStr(I0))
+                PrintLine(nfcom, "Datos Del Bloque:  " & CStr(I0))
                 'Imprime los datos en el archivo antes de volver al while de los datos
                 FileClose(nfdat)
                 ' Reopening for Input copies the block into the COM file. Reopening for Output
@@ -466,7 +466,7 @@ datos:
                 FileOpen(nfdat, "DAT$$TORVARIX.SELVARA", OpenMode.Input)
                 While Not EOF(nfdat)
                     L = LineInput(nfdat)
-                    PrintLine(H, L)
+                    PrintLine(nfcom, L)
                 End While
                 FileClose(nfdat)
                 FileOpen(nfdat, "DAT$$TORVARIX.SELVARA", OpenMode.Output)
@@ -474,7 +474,7 @@ datos:
                 GoTo fin
             End If
         End While
-        PrintLine(H, "Datos Del Bloque:  " & CStr(I0))
+        PrintLine(nfcom, "Datos Del Bloque:  " & CStr(I0))
 
         ' After the readings, the next word decides what follows: another header, empty space, or
         ' an inconsistency that is logged and skipped.
@@ -484,7 +484,7 @@ datos:
             FileOpen(nfdat, "DAT$$TORVARIX.SELVARA", OpenMode.Input)
             While Not EOF(nfdat)
                 L = LineInput(nfdat)
-                PrintLine(H, L)
+                PrintLine(nfcom, L)
             End While
             FileClose(nfdat)
             FileOpen(nfdat, "DAT$$TORVARIX.SELVARA", OpenMode.Output)
@@ -497,15 +497,15 @@ datos:
                 FileOpen(nfdat, "DAT$$TORVARIX.SELVARA", OpenMode.Input)
                 While Not EOF(nfdat)
                     L = LineInput(nfdat)
-                    PrintLine(H, L)
+                    PrintLine(nfcom, L)
                 End While
                 FileClose(nfdat)
                 FileOpen(nfdat, "DAT$$TORVARIX.SELVARA", OpenMode.Output)
                 GoTo Vacio
             Else
-                PrintLine(H, " ")
-                PrintLine(H, "Bloque con inconsistencias ")
-                PrintLine(H, " ")
+                PrintLine(nfcom, " ")
+                PrintLine(nfcom, "Bloque con inconsistencias ")
+                PrintLine(nfcom, " ")
                 Err_Num = 255
                 PrintLine(nfdat, "Dato inconsistente ")
 
@@ -514,7 +514,7 @@ datos:
                 FileOpen(nfdat, "DAT$$TORVARIX.SELVARA", OpenMode.Input)
                 While Not EOF(nfdat)
                     L = LineInput(nfdat)
-                    PrintLine(H, L)
+                    PrintLine(nfcom, L)
                 End While
                 FileClose(nfdat)
                 FileOpen(nfdat, "DAT$$TORVARIX.SELVARA", OpenMode.Output)
@@ -535,7 +535,7 @@ Vacio:
             GoTo Vacio
         Else
             Err_Num = 255
-            PrintLine(H, "Inconsistencia en la memoria ")
+            PrintLine(nfcom, "Inconsistencia en la memoria ")
             GoTo datoerror
         End If
 datoerror:
@@ -552,26 +552,26 @@ datoerror:
         GoTo encabezado
 
 fin:
-        PrintLine(nfbak, "Información resumida de los datos ")
-        PrintLine(nfbak, "registrados en la memoria.")
-        PrintLine(nfbak, " ")
+        PrintLine(nfarchivo, "Información resumida de los datos ")
+        PrintLine(nfarchivo, "registrados en la memoria.")
+        PrintLine(nfarchivo, " ")
         If Err_Num <> 0 Then
-            PrintLine(nfbak, "Memoria con inconsistencias ")
+            PrintLine(nfarchivo, "Memoria con inconsistencias ")
         End If
-        PrintLine(nfbak, " ")
-        PrintLine(nfbak, "Cantidad de bloques de datos:  " & CStr(Bloques))
-        PrintLine(nfbak, "Cantidad total de lecturas registradas:  " & CStr(Datos_Totales))
-        PrintLine(nfbak, "Cantidad de lugares vacíos:  " & CStr(Vacio))
-        PrintLine(nfbak, " ")
-        PrintLine(nfbak, " ")
+        PrintLine(nfarchivo, " ")
+        PrintLine(nfarchivo, "Cantidad de bloques de datos:  " & CStr(Bloques))
+        PrintLine(nfarchivo, "Cantidad total de lecturas registradas:  " & CStr(Datos_Totales))
+        PrintLine(nfarchivo, "Cantidad de lugares vacíos:  " & CStr(Vacio))
+        PrintLine(nfarchivo, " ")
+        PrintLine(nfarchivo, " ")
 
 
         'Copia los comentarios al final del archivo
-        FileClose(H)
-        FileOpen(H, "COM$$TORVARIX.SELVARA", OpenMode.Input)
-        While Not EOF(H)
-            L = LineInput(H)
-            PrintLine(nfbak, L)
+        FileClose(nfcom)
+        FileOpen(nfcom, "COM$$TORVARIX.SELVARA", OpenMode.Input)
+        While Not EOF(nfcom)
+            L = LineInput(nfcom)
+            PrintLine(nfarchivo, L)
         End While
         '==============
 
@@ -592,30 +592,30 @@ terror:
         Select Case Err_Num
 
             Case 76 ' No existe el directorio
-                Mediciones = "No existe el directorio solicitado." & ControlChars.Lf
-                Mediciones = Mediciones & "Créelo y vuelva a intentar"
+                Mensaje = "No existe el directorio solicitado." & ControlChars.Lf
+                Mensaje = Mensaje & "Créelo y vuelva a intentar"
             Case 55 ' no se puede sobreescribir
-                Mediciones = "El archivo solicitado ya está" & ControlChars.Lf
-                Mediciones = Mediciones & "abierto. Ciérrelo y vuelva a" & ControlChars.Lf
-                Mediciones = Mediciones & "intentar."
+                Mensaje = "El archivo solicitado ya está" & ControlChars.Lf
+                Mensaje = Mensaje & "abierto. Ciérrelo y vuelva a" & ControlChars.Lf
+                Mensaje = Mensaje & "intentar."
             Case 64 ' Nombre incorrecto
-                Mediciones = "El nombre solicitado es incorrecto." & ControlChars.Lf
-                Mediciones = Mediciones & "Verifique que tenga 8 letras" & ControlChars.Lf
-                Mediciones = Mediciones & "de nombre y 3 de extensión"
+                Mensaje = "El nombre solicitado es incorrecto." & ControlChars.Lf
+                Mensaje = Mensaje & "Verifique que tenga 8 letras" & ControlChars.Lf
+                Mensaje = Mensaje & "de nombre y 3 de extensión"
             Case 70 ' Permiso denegado
-                Mediciones = "Permiso denegado."
+                Mensaje = "Permiso denegado."
             Case 71 ' Unidad no lista
-                Mediciones = "La unidad de disco no está lista."
+                Mensaje = "La unidad de disco no está lista."
             Case 61 ' Disco lleno
-                Mediciones = "El disco está lleno y por esta razón " & ControlChars.Lf
-                Mediciones = Mediciones & "NO SE HAN PODIDO GUARDAR LOS DATOS !!!" & ControlChars.Lf
+                Mensaje = "El disco está lleno y por esta razón " & ControlChars.Lf
+                Mensaje = Mensaje & "NO SE HAN PODIDO GUARDAR LOS DATOS !!!" & ControlChars.Lf
             Case Else
                 On Error GoTo 0
                 FileClose()
                 Error Err_Num
         End Select
 
-        I = MsgBox(Mediciones)
+        I = MsgBox(Mensaje)
         On Error GoTo 0
         FileClose()
 

@@ -4,7 +4,7 @@ Friend Class Prog_Fecha
 	Inherits System.Windows.Forms.Form
 
     Private Sub Boton_Aceptar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Boton_Aceptar.Click
-        Dim Tiempo_Out As Short
+        Dim Largo_Respuesta As Short
         Dim Comando As String
         Dim Respuesta As String
         Boton_Cancelar.Enabled = False
@@ -13,8 +13,8 @@ Friend Class Prog_Fecha
         Comando = "F" & Microsoft.VisualBasic.Right("0" & CStr(Combo_Dias.SelectedIndex + 1), 2) & "/"
         Comando = Comando & Microsoft.VisualBasic.Right("0" & CStr(Combo_Meses.SelectedIndex + 1), 2) & "/"
         Comando = Comando & Microsoft.VisualBasic.Right("0" & CStr(Combo_Anios.SelectedIndex), 2)
-        Tiempo_Out = 4
-        Respuesta = NOLA.Enviar_Comando(Comando, Tiempo_Out)
+        Largo_Respuesta = 4
+        Respuesta = NOLA.Enviar_Comando(Comando, Largo_Respuesta)
         Select Case Respuesta
             Case "OK" & vbCrLf
             Case "NC" & vbCrLf

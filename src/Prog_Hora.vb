@@ -4,7 +4,7 @@ Friend Class Prog_Hora
 	Inherits System.Windows.Forms.Form
     
     Private Sub Boton_Aceptar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Boton_Aceptar.Click
-        Dim Tiempo_Out As Short
+        Dim Largo_Respuesta As Short
         Dim Comando As String
         Dim Respuesta As String
         Boton_Cancelar.Enabled = False
@@ -12,8 +12,8 @@ Friend Class Prog_Hora
         ' pads to two digits, so 7:05 gives "H07:05".
         Comando = "H" & Microsoft.VisualBasic.Right("0" & CStr(Combo_Horas.SelectedIndex), 2) & ":"
         Comando = Comando & Microsoft.VisualBasic.Right("0" & CStr(Combo_Minutos.SelectedIndex), 2)
-        Tiempo_Out = 4
-        Respuesta = NOLA.Enviar_Comando(Comando, Tiempo_Out)
+        Largo_Respuesta = 4
+        Respuesta = NOLA.Enviar_Comando(Comando, Largo_Respuesta)
         Select Case Respuesta
             ' Replies must match exactly, trailing CR LF included; OK needs no further action.
             Case "OK" & vbCrLf
