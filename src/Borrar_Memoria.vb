@@ -41,7 +41,7 @@ Friend Class Borrar_Memoria
         resp = Enviar_Comando(comando, Largo_Respuesta)
 
         comando = "L"
-        Largo_Respuesta = 49
+        Largo_Respuesta = Len_Comando_L
         resp = Enviar_Comando(comando, Largo_Respuesta)
 
         Espera_Entre_Comandos()
@@ -182,7 +182,7 @@ Friend Class Borrar_Memoria
         Fondo.Cursor = System.Windows.Forms.Cursors.WaitCursor
 
         comando = "L"
-        Largo_Respuesta = 49
+        Largo_Respuesta = Len_Comando_L
         resp = Enviar_Comando(comando, Largo_Respuesta)
 
         Backup_Modo = Mid(resp, 37, 2)

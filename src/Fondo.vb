@@ -38,7 +38,7 @@ Friend Class Fondo
 			Select Case responde
 				
 				Case "OK" & vbCrLf
-					responde = Enviar_Comando("L", 49)
+					responde = Enviar_Comando("L", Len_Comando_L)
 					Espera_Entre_Comandos()
 					
 					' The two characters at position 37 of the 49-character status reply give the
@@ -146,7 +146,7 @@ Friend Class Fondo
             Espere.Label2.Text = "Terminando el enlace de comunicaciones"
             Espere.Show()
             Application.DoEvents()
-            responde = Enviar_Comando("L", 49)
+            responde = Enviar_Comando("L", Len_Comando_L)
             Est_actual = Mid(responde, 37, 2)
             Espere.Label2.Text = "Enlace terminado"
             Espere.Refresh()

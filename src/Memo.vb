@@ -420,7 +420,7 @@ L0:
         Dim cadena As String
         ' Runs on every close, even without a download. Chars 37-38 of the "L" reply hold the mode
         ' to restore.
-        cadena = Enviar_Comando("L", 49) 'antes 4
+        cadena = Enviar_Comando("L", Len_Comando_L) 'antes 4
         Backup_Modo = Mid(cadena, 37, 2)
 
         ' Aquí se deben volver a colocar los parámetros iniciales del

@@ -179,7 +179,7 @@ Module NOLA
             ' waits out the 2000 ms and takes the recovery branch.
             Do
             Loop Until (Comunicacion.serie.BytesToRead = Largo_Respuesta) Or _
-                (System.Math.Abs(System.Environment.TickCount - c) > 2000)
+                (System.Math.Abs(System.Environment.TickCount - c) > Time_Out_Rta * 1000)
 
             'Si se recibio la cantidad esperada antes del timeout
             If (Comunicacion.serie.BytesToRead = Largo_Respuesta) Then
@@ -225,7 +225,7 @@ Module NOLA
             Else
                 c = System.Environment.TickCount
                 Do
-                Loop Until System.Math.Abs(System.Environment.TickCount - c) > 1000
+                Loop Until System.Math.Abs(System.Environment.TickCount - c) > Time_Out_Com * 1000
 
                 If Comunicacion.serie.BytesToRead > 0 Then rta = Comunicacion.serie.ReadExisting()
                 ' After 1 s and a drain, 32 'U' characters are sent and a 4-byte "OK" plus CrLf is
@@ -237,7 +237,7 @@ Module NOLA
                 c = System.Environment.TickCount
                 Do
                 Loop Until (Comunicacion.serie.BytesToRead = 4) Or _
-                      (System.Math.Abs(System.Environment.TickCount - c) > 2000)
+                      (System.Math.Abs(System.Environment.TickCount - c) > Time_Out_Rta * 1000)
 
                 If Comunicacion.serie.BytesToRead = 0 Then
                     Return "NC" & vbCrLf
@@ -265,7 +265,7 @@ Module NOLA
         t = System.Environment.TickCount
         Do
 
-        Loop Until (System.Math.Abs(System.Environment.TickCount - t) > 500)
+        Loop Until (System.Math.Abs(System.Environment.TickCount - t) > Tiempo_entre_comandos * 1000)
 
 
     End Sub

@@ -57,11 +57,11 @@ Friend Class Supervisor
         ' Repaints the label before the blocking device call.
         Leyendo.Refresh()
 
-        respuesta = NOLA.Enviar_Comando("L", 49)
+        respuesta = NOLA.Enviar_Comando("L", NOLA.Len_Comando_L)
 
         ' Only a reply of exactly 49 characters is parsed. Any other reply is compared with the
         ' short codes.
-        If Len(respuesta) = 49 Then
+        If Len(respuesta) = NOLA.Len_Comando_L Then
             Equipo.Text = VB.Left(respuesta, 3)
             Alcance.Text = Mid(respuesta, 5, 2)
             ' The range divided by 4 is rounded into an Integer. For example, a range of "20"
