@@ -12,7 +12,7 @@ Imports LFLink_10_21.NOLA
 Friend Class Borrar_Memoria
 	Inherits System.Windows.Forms.Form
 	
-    Private T_Base, T_Fin_Borrado As Integer
+    Private T_Fin_Borrado As Integer
 	Private Backup_Modo As String
     Private noPuedoSalir As Boolean
 
@@ -165,7 +165,6 @@ Friend Class Borrar_Memoria
 	End Sub
 	
     Private Sub Borrar_Memoria_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Dim closeReason As System.Windows.Forms.CloseReason = eventArgs.CloseReason
 
         eventArgs.Cancel = noPuedoSalir
     End Sub

@@ -1,9 +1,5 @@
-imports Microsoft.VisualBasic
-Imports System
-
 Friend Class Fondo
 	Inherits System.Windows.Forms.Form
-    Public t0 As Object
 	Public Sub IDC_ACERCA_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles IDC_ACERCA.Click
 		AboutBox.Show(Me)
 	End Sub
@@ -237,7 +233,7 @@ Friend Class Fondo
                 End While
                 Visor.List1.Items.Add(FileChain)
             Loop
-            FileClose((hand))
+            FileClose(hand)
         End If
     End Sub
     Private Function fVerificarContenido(ByRef selectedFile As String) As String
@@ -266,11 +262,11 @@ Friend Class Fondo
                 Exit Do
             End If
         Loop
-        FileClose((indice))
+        FileClose(indice)
         If noOk Then Return "notOk"
         Return "ok"
 fEx:
-        FileClose((indice))
+        FileClose(indice)
         Return "notOk"
 
     End Function

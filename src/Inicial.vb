@@ -118,7 +118,6 @@ ChequearEnlace:
 
                 Fondo.IDC_SETUP.Enabled = True
                 Fondo.IDC_SETUP.Visible = True
-                Fondo.IDC_SETUP.Visible = True
                 Fondo.IDC_SEPARADOR_1.Visible = True
         End Select
 

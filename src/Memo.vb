@@ -23,7 +23,6 @@ Friend Class Memo
         ' FilterIndex is 1-based; any index other than 2 falls back to csv.
         CommonDialog1Save.FilterIndex = 0
 
-        Dim Tiene_Tipo As Boolean = False
         Dim Tipo_Escritura As Integer
         Dim Hay_Error As String
         Dim Ans As Integer
@@ -248,10 +247,8 @@ siguiente:
         resta_check_numerica = valor_original_hex - resultadofinalhex
         If resta_check_numerica = 0 Then
             Debug.Print("checksum ok")
-            Tiene_Tipo = True
         Else
             Debug.Print("checksum wrong")
-            Tiene_Tipo = False
             MsgBox("Hubo un problema durante la recepción", MsgBoxStyle.Exclamation, "Checksum wrong")
             ' Nothing is saved from a dump that fails the checksum.
             Command1.Enabled = True
@@ -406,7 +403,6 @@ L0:
     End Sub
 
     Private Sub Memo_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
 
         ' Closing is refused while noPuedoSalir is True.
         eventArgs.Cancel = Me.noPuedoSalir

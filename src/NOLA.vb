@@ -156,7 +156,6 @@ Module NOLA
         Dim rta As String
         Dim cks As Integer
         Dim borrando As String
-        Dim check1 As Boolean
         Dim j As Integer
         Dim c As Long
         Dim k As Integer
@@ -216,8 +215,7 @@ Module NOLA
                 End Select
                 ' "LF-LINK 1.0" was accepted above. Any other "LF-LINK x.y" reply is stored in
                 ' Inicial.iVersion and reported as "incompatible".
-                check1 = rta Like "LF-LINK ?.?" & vbCrLf
-                If check1 Then
+                If rta Like "LF-LINK ?.?" & vbCrLf Then
                     Inicial.iVersion = rta
                     Return "incompatible"
                 End If
@@ -686,7 +684,6 @@ terror:
         On Error GoTo 0
 
         Dim m As String
-        Dim n As String
 
         m = ""
         On Error Resume Next
@@ -716,7 +713,6 @@ terror:
             ' Sets the current directory used by the relative temp file names in
             ' Guarda_En_Archivo. The first run does not change it.
             ChDir(GenDirDato)
-            n = "Com_PORT"
             ' Resume Next stays in effect for the rest of Main.
             On Error Resume Next
             nombrePuertoSerie = sh.RegRead("HKEY_CURRENT_USER\Software\Lorbetra\" & Titulo & "\Com_PORT")

@@ -4,7 +4,6 @@ Module misVentanas
     ''' carries over.
     ''' </summary>
     Dim Msj As String
-    Dim n As Integer
 
     '---------------------------------------------------------------------------
     Sub ventanaNC()
