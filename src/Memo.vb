@@ -112,7 +112,7 @@ siguiente:
         Command1.Enabled = False
 
         Espere.Show()
-        System.Windows.Forms.Application.DoEvents() 'ATENCIÓN
+        System.Windows.Forms.Application.DoEvents()
 
         Dim comando As String = New String("U", 32) '32 caracteres U para Kronos! ATENCION
         Dim largoRespuesta As Short = 4
@@ -120,7 +120,7 @@ siguiente:
 
         Espera_Entre_Comandos()
         Espere.Close()
-        System.Windows.Forms.Application.DoEvents() 'ATENCIÓN
+        System.Windows.Forms.Application.DoEvents()
 
         Select Case respuesta
             ' Any reply other than exactly "OK" + CRLF aborts and closes the form.
@@ -139,16 +139,16 @@ siguiente:
         'send command 
         Comunicacion.serie.Write("DDD")
         ProgressBar1.Minimum = 0
-        ProgressBar1.Maximum = 20487 'ttt_anterivo es la memoria total del daq 
+        ProgressBar1.Maximum = 20487 'memoria total del equipo
         Label1.Visible = True
         Label1.Text = "Recibiendo ..."
 
-        'espera q se llene el buffer de 20487 o uil segundos
+        'espera que se llene el buffer de 20487 o pasen 45 segundos
         Dim t_Inicial As Long = Environment.TickCount
         ' The dump is collected as it arrives: a tty holds fewer unread bytes than the whole dump.
         Dim cadena_recibida As String = ""
         Do
-            System.Windows.Forms.Application.DoEvents() 'ATENCIÓN
+            System.Windows.Forms.Application.DoEvents()
             If Comunicacion.serie.BytesToRead > 0 Then cadena_recibida = cadena_recibida & Comunicacion.serie.ReadExisting()
             ' Values above 20487 would exceed ProgressBar1.Maximum and throw, so the bar is not
             ' updated then.
@@ -156,7 +156,7 @@ siguiente:
             Else
                 ProgressBar1.Value = Len(cadena_recibida)
             End If
-        Loop Until Len(cadena_recibida) >= 20487 Or Math.Abs(Environment.TickCount - t_Inicial) > 40000 + 5000 'antes 40000
+        Loop Until Len(cadena_recibida) >= 20487 Or Math.Abs(Environment.TickCount - t_Inicial) > 40000 + 5000
 
         noPuedoSalir = False
 
@@ -416,7 +416,7 @@ L0:
         Dim cadena As String
         ' Runs on every close, even without a download. Chars 37-38 of the "L" reply hold the mode
         ' to restore.
-        cadena = Enviar_Comando("L", Len_Comando_L) 'antes 4
+        cadena = Enviar_Comando("L", Len_Comando_L)
         Backup_Modo = Mid(cadena, 37, 2)
 
         ' Aquí se deben volver a colocar los parámetros iniciales del

@@ -322,13 +322,10 @@ Module NOLA
         nfcom = FreeFile()
         FileOpen(nfcom, "COM$$TORVARIX.SELVARA", OpenMode.Output)
 
-        '================================================
-        'CONTROLLING=====================================
         Datos_Totales = 0
         Vacio = 0
         Bloques = 0
         I1 = 0 ' Se usa como indice de la memoria
-        '================================================
 
         If Memoria(I1) = "FFFF " Then
             GoTo Vacio
@@ -345,7 +342,6 @@ Module NOLA
 encabezado:
 
         'arma el encabezado del archivo
-        '4------------------------------------------------------------
         I0 = 0
 
         If Check_Bloque(I1) Then
@@ -430,7 +426,6 @@ encabezado:
             GoTo datoerror
         End If
 datos:
-        '5------------------------------------------------------------
         'Toma todos los Datos
 
         While Check_Dato(Memoria(I1))

@@ -15,7 +15,6 @@ Friend Class Supervisor
     End Sub
     Private Sub Supervisor_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         myError = False
-'acá arranca------------------------------------------------------------------------------------------
         Fondo.IDC_MENU.Enabled = False
         Me.Left = 0
         Me.Top = 0
