@@ -114,7 +114,7 @@ siguiente:
         Espere.Show()
         System.Windows.Forms.Application.DoEvents()
 
-        Dim comando As String = New String("U", 32) '32 caracteres U para Kronos! ATENCION
+        Dim comando As String = New String("U", 32) '32 caracteres U para Kronos
         Dim largoRespuesta As Short = 4
         Dim respuesta As String = Enviar_Comando(comando, largoRespuesta)
 
